@@ -73,7 +73,8 @@ Public Class NetworkplusSimulator
         str_length = 0 : ln = 0
         If (txtconsole.Text <> "") Then
             szQuery = prompt
-            strcommand = Split(txtconsole.Text, ControlChars.CrLf)
+            ' Enter puts a bare Lf into the text under Mono, so both line breaks split a line.
+            strcommand = Split(Replace(txtconsole.Text, ControlChars.CrLf, ControlChars.Lf), ControlChars.Lf)
             ' This value is never read; only the last one or two lines matter.
             str_length = Len(strcommand(cnt))
             x = UBound(strcommand)
