@@ -1,0 +1,36 @@
+Imports System.Threading
+
+''' <summary>
+''' Works the programs' windows as a user would: keys go through SendKeys to the active window,
+''' and each message box that opens is read and answered.
+''' </summary>
+Public Module Ui
+    Public Sub Pump(Optional ByVal ms As Integer = 300)
+        Dim until As Date = Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While Now < until
+    End Sub
+
+    Public Sub Type(ByVal keys As String)
+        SendKeys.SendWait(keys)
+        Pump()
+    End Sub
+
+    ''' <summary>Runs the action, answering every message box it opens; gives their captions.</summary>
+    Public Function Answer(ByVal action As Action, Optional ByVal reply As DialogResult = DialogResult.OK) As List(Of String)
+        Dim captions As New List(Of String)
+        Using t As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.Modal Then captions.Add(f.Text) : f.DialogResult = reply
+                                   Next
+                               End Sub
+            t.Start()
+            action()
+            Pump()
+        End Using
+        Return captions
+    End Function
+End Module
