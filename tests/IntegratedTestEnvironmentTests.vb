@@ -1,0 +1,98 @@
+Imports Xunit
+Imports IntegratedTestEnvironment.My.MyProject
+
+''' <summary>
+''' The program's screens as its own code joins them, through its default form instances. The
+''' sign-in helper's stand-in, with its account administrator / Passw0rd, lies beside the program.
+''' </summary>
+<Collection("Windows")>
+Public Class IntegratedTestEnvironmentTests
+    Implements IDisposable
+
+    <Fact>
+    Public Sub StartShowsTheSplashThenTheMainWindow()
+        ' The program runs its own message loop on a thread of its own, watched from this one.
+        Dim program As New Threading.Thread(Sub() GetType(IntegratedTestEnvironment.frmITE).Assembly.EntryPoint.Invoke(Nothing, {New String() {}}))
+        program.SetApartmentState(Threading.ApartmentState.STA)
+        program.Start()
+        Dim seen As New List(Of String)
+        Dim shown As String
+        Do
+            Threading.Thread.Sleep(50)
+            shown = Join(Application.OpenForms.Cast(Of Form).ToArray().Where(Function(f) f.Visible).Select(Function(f) f.Name).ToArray(), ",")
+            If shown <> "" AndAlso (seen.Count = 0 OrElse seen.Last() <> shown) Then seen.Add(shown)
+        Loop Until shown = "frmITE" OrElse Not program.IsAlive
+        Application.OpenForms("frmITE").BeginInvoke(New Action(AddressOf Application.OpenForms("frmITE").Close))
+        program.Join()
+        Assert.StartsWith("SplashITE", seen.First())
+        Assert.Equal("frmITE", seen.Last())
+    End Sub
+
+    Private Function SignIn(ByVal user As String, ByVal password As String) As List(Of String)
+        Forms.frmPasswd.Show()
+        Forms.frmPasswd.TextBox1.Text = user
+        Forms.frmPasswd.TextBox2.Text = password
+        Return Answer(AddressOf Forms.frmPasswd.cmdSubmit.PerformClick)
+    End Function
+
+    <Fact>
+    Public Sub ListedAccountOpensTheExamList()
+        Assert.Empty(SignIn("administrator", "Passw0rd"))
+        Assert.True(Forms.frmSelExam.Visible)
+        Assert.False(Forms.frmPasswd.Visible)
+        Assert.Equal("", Forms.frmPasswd.TextBox1.Text & Forms.frmPasswd.TextBox2.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SignInRefusesEmptyFieldsAndAWrongPassword()
+        Assert.Equal({"Login Error"}, SignIn("", "Passw0rd"))
+        Assert.Equal({"Login Error"}, SignIn("administrator", ""))
+        Assert.Equal({"login failed"}, SignIn("administrator", "wrong"))
+        Assert.True(Forms.frmPasswd.Visible)
+        Assert.False(Forms.frmSelExam.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub SignInCancelShowsTheMainWindowAgain()
+        Forms.frmPasswd.Show()
+        Forms.frmPasswd.cmdCancel.PerformClick()
+        Pump()
+        Assert.True(Forms.frmITE.Visible)
+        Assert.False(Forms.frmPasswd.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ExamListHoldsEachExamOfTheDatabase()
+        Forms.frmSelExam.Show()
+        Assert.Equal({"101(Networking)", "100-105(CCENT)"}, Forms.frmSelExam.cboExamList.Items.Cast(Of String)())
+    End Sub
+
+    <Fact>
+    Public Sub ChosenExamOpensItsAdvancedOptions()
+        Forms.frmSelExam.Show()
+        Assert.Equal({"No Exam Selected"}, Answer(AddressOf Forms.frmSelExam.cmdNext.PerformClick))
+        Assert.False(Forms.frmAdvOption.Visible)
+        Forms.frmSelExam.cboExamList.SelectedIndex = 1
+        Assert.Empty(Answer(AddressOf Forms.frmSelExam.cmdNext.PerformClick))
+        Assert.Equal("Exam: 100-105(CCENT)", Forms.frmAdvOption.lblExam.Text)
+        Assert.False(Forms.frmSelExam.Visible)
+        Forms.frmAdvOption.Close()
+        Assert.True(Forms.frmITE.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ExamListCancelShowsTheMainWindowAgain()
+        Dim exams = Forms.frmSelExam
+        exams.Show()
+        exams.cmdExit.PerformClick()
+        Pump()
+        Assert.True(Forms.frmITE.Visible)
+        Assert.False(exams.Visible)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+    End Sub
+End Class
