@@ -11,18 +11,10 @@ Public Class IntegratedTestEnvironmentTests
 
     <Fact>
     Public Sub StartShowsTheSplashThenTheMainWindow()
-        ' The program runs its own message loop on a thread of its own, watched from this one.
-        Dim program As New Threading.Thread(Sub() GetType(IntegratedTestEnvironment.frmITE).Assembly.EntryPoint.Invoke(Nothing, {New String() {}}))
-        program.SetApartmentState(Threading.ApartmentState.STA)
-        program.Start()
         Dim seen As New List(Of String)
-        Dim shown As String
-        Do
-            Threading.Thread.Sleep(50)
-            shown = Join(Application.OpenForms.Cast(Of Form).ToArray().Where(Function(f) f.Visible).Select(Function(f) f.Name).ToArray(), ",")
-            If shown <> "" AndAlso (seen.Count = 0 OrElse seen.Last() <> shown) Then seen.Add(shown)
-        Loop Until shown = "frmITE" OrElse Not program.IsAlive
-        Application.OpenForms("frmITE").BeginInvoke(New Action(AddressOf Application.OpenForms("frmITE").Close))
+        Dim program = Start(GetType(IntegratedTestEnvironment.frmITE), seen)
+        Dim main As Form = Application.OpenForms("frmITE")
+        main.Invoke(New Action(AddressOf main.Close))
         program.Join()
         Assert.StartsWith("SplashITE", seen.First())
         Assert.Equal("frmITE", seen.Last())
@@ -91,8 +83,6 @@ Public Class IntegratedTestEnvironmentTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Dispose()
-        Next
+        DisposeAll()
     End Sub
 End Class

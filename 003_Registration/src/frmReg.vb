@@ -290,7 +290,7 @@ Public Class frmReg
                     Dim apppath11 As String = App_path1() & "\CCENT"
                     Dim drivename1 As String = apppath.Substring(0, 1)
                     result1 = obj1.WritePassFile(pid, apppath11, drivename1)
-                    If result = True Then
+                    If result1 = True Then
                         Try
 
                             If System.Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable() Then
@@ -490,7 +490,7 @@ Public Class frmReg
                     Dim apppath2_0 As String = App_path1() & "\CCENT"
                     Dim drivename As String = exepath1.Substring(0, 1)
                     result = obj.WritePassFile(pid1, apppath2_0, drivename)
-                    If results = True Then
+                    If result = True Then
 
                         Try
 
