@@ -45,9 +45,10 @@ Public Class NetworkplusSimulatorTests
 
     <Fact>
     Public Sub NextCommandIsReadFromTheNewPrompt()
-        Type("ping localhost{ENTER}")
         Type("dir{ENTER}")
-        Assert.EndsWith("Average = 0ms" & vbCrLf & "C:>dir" & vbCrLf & vbCrLf & "command not found" & vbCrLf & "C:>", Console().Replace(vbLf, vbCrLf).Replace(vbCr & vbCrLf, vbCrLf))
+        Type("ping localhost{ENTER}")
+        Assert.Matches("command not found\r\nC:>ping localhost\r?\n\r\nPinging Host1", Console())
+        Assert.EndsWith("Average = 0ms" & vbCrLf & "C:>", Console())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
