@@ -11,8 +11,9 @@ Namespace Global.System.Management
             Dim disks As New ManagementObjectCollection
             For Each disk As String In IO.Directory.GetDirectories("/sys/block")
                 For Each file As String In {disk & "/serial", disk & "/device/serial"}
-                    If IO.File.Exists(file) AndAlso IO.File.ReadAllText(file).Trim() <> "" Then
-                        disks.Add(New ManagementObject From {{"SerialNumber", IO.File.ReadAllText(file).Trim()}})
+                    Dim serial As String = If(IO.File.Exists(file), IO.File.ReadAllText(file).Trim(), "")
+                    If serial <> "" Then
+                        disks.Add(New ManagementObject From {{"SerialNumber", serial}})
                         Exit For
                     End If
                 Next
