@@ -31,8 +31,10 @@ case "${1:-test}" in
   test)
     helper tests/$bin
     simulator tests/$bin
+    xunit="mono $HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe tests/$bin/Security.Tests.dll -noshadow"
+    # the tests marked Network=None run after the others, in a network namespace with only lo up
     xvfb-run -a -s "-screen 0 1024x768x24" bash -c "openbox & sleep 1
-      mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe tests/$bin/Security.Tests.dll -noshadow" ;;
+      $xunit -notrait Network=None && unshare -n sh -c 'ip link set lo up && $xunit -trait Network=None'" ;;
   example) exec mono 001_Networkplussim/example/$bin/NetworkplussimExample.exe ;;
   ite) helper $ite/$bin; exec mono $ite/$bin/IntegratedTestEnvironment.exe ;;
   registration) # with explorer.exe's stand-in first on PATH

@@ -100,6 +100,20 @@ Public Class RegistrationTests
         Assert.Contains("""nameofhost"" value=" & Net.Dns.GetHostEntry(Net.Dns.GetHostName()).HostName, page)
     End Sub
 
+    ' Run by run.sh in a network namespace of its own, with only the loopback up.
+    <Fact, Trait("Network", "None")>
+    Public Sub WithoutANetworkTheRequestOffersManualActivation()
+        Assert.Equal({"No Internet Connection"}, Answer(AddressOf Reg().cmdActivate.PerformClick, DialogResult.No))
+        Assert.True(Forms.frmReg.Visible)
+        Assert.Null(Application.OpenForms("frmPrint"))
+        Answer(AddressOf Reg().cmdActivate.PerformClick, DialogResult.Yes)
+        Assert.True(Forms.frmPrint.Visible)
+        Assert.Equal(Forms.frmReg.GetProdID(), Forms.frmPrint.lblPid.Text)
+        Assert.False(Forms.frmReg.Visible)
+        Forms.frmPrint.Close()
+        Assert.True(Forms.frmReg.Visible)
+    End Sub
+
     <Fact>
     Public Sub ExitEndsTheProgram()
         Dim program = Start(GetType(Registration.frmReg), New List(Of String))
