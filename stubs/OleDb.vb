@@ -34,6 +34,10 @@ Namespace Global.System.Data.OleDb
         Public Function ExecuteReader() As OleDbDataReader
             Return New OleDbDataReader(command.ExecuteReader())
         End Function
+
+        Public Sub Dispose()
+            command.Dispose()
+        End Sub
     End Class
 
     Public Class OleDbDataReader
@@ -46,6 +50,10 @@ Namespace Global.System.Data.OleDb
         Public Function Read() As Boolean
             Return reader.Read()
         End Function
+
+        Public Sub Close()
+            reader.Close()
+        End Sub
 
         Default Public ReadOnly Property Item(ByVal ordinal As Integer) As Object
             Get

@@ -36,6 +36,19 @@ Public Class IntegratedTestEnvironmentTests
     End Sub
 
     <Fact>
+    Public Sub PasswordWithSpacesAndQuotesReachesTheHelperAsTyped()
+        Dim accounts As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "accounts.txt")
+        Dim listed As String = IO.File.ReadAllText(accounts)
+        IO.File.AppendAllText(accounts, "tester,my  ""secret""" & vbLf)
+        Try
+            Assert.Empty(SignIn("tester", "my  ""secret"""))
+            Assert.True(Forms.frmSelExam.Visible)
+        Finally
+            IO.File.WriteAllText(accounts, listed)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SignInRefusesEmptyFieldsAndAWrongPassword()
         Assert.Equal({"Login Error"}, SignIn("", "Passw0rd"))
         Assert.Equal({"Login Error"}, SignIn("administrator", ""))

@@ -108,7 +108,8 @@ Private Shared Function LogonUser(<MarshalAs(UnmanagedType.VBByRefStr)> _
 
             ' Trim is applied only on this path. The LogonUser path passes the text as typed.
             Dim S = "xxx" & "," & Trim(TextBox1.Text) & "," & Trim(TextBox2.Text)
-            MyProcess.StartInfo.Arguments = S
+            ' Quoted as one argument, so spaces, quotes and backslashes reach the helper as typed.
+            MyProcess.StartInfo.Arguments = """" & Regex.Replace(Regex.Replace(S, "(\\*)""", "$1$1\"""), "(\\+)$", "$1$1") & """"
             MyProcess.Start()
 
             ' This blocks the UI thread until the helper exits.
@@ -118,6 +119,7 @@ Private Shared Function LogonUser(<MarshalAs(UnmanagedType.VBByRefStr)> _
             ' Exit code 1 means accepted and 0 means rejected. Any other value is shown as a bare
             ' number.
             i = MyProcess.ExitCode
+            MyProcess.Close()
 
             If i = 0 Then
                 MsgBox("Please check the login details", MsgBoxStyle.Critical, "login failed")

@@ -40,6 +40,7 @@ Public Class frmSelExam
         Dim dr As OleDbDataReader = MyCommand.ExecuteReader()
         ' Each item reads ExamNum(ExamTitle). For example, 101 and Networking give
         ' "101(Networking)". A null in either column fails the conversion to String.
+        Try
         While dr.Read()
 
             exam2 = ""
@@ -51,6 +52,11 @@ Public Class frmSelExam
             exam = ""
 
         End While
+        Finally
+            dr.Close()
+            MyCommand.Dispose()
+            MyConnection.Close()
+        End Try
         
 
     End Sub
