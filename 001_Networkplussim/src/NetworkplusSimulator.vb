@@ -29,9 +29,6 @@ Public Class NetworkplusSimulator
     End Sub
 
     Private Sub txtconsole_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtconsole.KeyPress
-        Dim str As String
-        str = txtconsole.Text
-
         ' Only Enter is handled and e.Handled is never set, so the TextBox still processes the
         ' keystroke after this handler returns.
         If e.KeyChar = Chr(13) Then
@@ -66,17 +63,12 @@ Public Class NetworkplusSimulator
     End Sub
 
     Private Function fetchcommand_typed() As String
-        Dim szQuery As String
-        Dim x, cnt, str_length, i, ln As Integer
+        Dim x, ln As Integer
         Dim strcommand() As String
-        x = 0 : cnt = 0 : szQuery = ""
-        str_length = 0 : ln = 0
+        x = 0 : ln = 0
         If (txtconsole.Text <> "") Then
-            szQuery = prompt
             ' Enter puts a bare Lf into the text under Mono, so both line breaks split a line.
             strcommand = Split(Replace(txtconsole.Text, ControlChars.CrLf, ControlChars.Lf), ControlChars.Lf)
-            ' This value is never read; only the last one or two lines matter.
-            str_length = Len(strcommand(cnt))
             x = UBound(strcommand)
             ' The last line is empty when the text ends with CrLf, so the command is then taken
             ' from the line before it.
@@ -86,15 +78,15 @@ Public Class NetworkplusSimulator
                 ln = Len(strcommand(x)) - Len(prompt)
                 ' InStr is nonzero if the prompt appears anywhere in the line, not only at its
                 ' start.
-                If (InStr(strcommand(UBound(strcommand)), szQuery)) Then
-                    query_rec = Microsoft.VisualBasic.Right(strcommand(UBound(strcommand)), ln)
+                If (InStr(strcommand(x), prompt)) Then
+                    query_rec = Microsoft.VisualBasic.Right(strcommand(x), ln)
                 Else
                     query_rec = ""
                 End If
             Else
                 ln = Len(strcommand(x - 1)) - Len(prompt)
-                If (InStr(strcommand(UBound(strcommand) - 1), szQuery)) Then
-                    query_rec = Microsoft.VisualBasic.Right(strcommand(UBound(strcommand) - 1), ln)
+                If (InStr(strcommand(x - 1), prompt)) Then
+                    query_rec = Microsoft.VisualBasic.Right(strcommand(x - 1), ln)
                 Else
                     query_rec = ""
                 End If
@@ -170,7 +162,7 @@ Public Class NetworkplusSimulator
 
         ' Space(36) lines up the second DNS server under the first one. "DNS Servers . . . . . . .
         ' . . . . : " is 36 characters long.
-        Dim gstr As String = "Windows IP Configuration" & ControlChars.NewLine & "Host Name . . . . . . . . . . . . : Host1" & ControlChars.NewLine & _
+        Return "Windows IP Configuration" & ControlChars.NewLine & "Host Name . . . . . . . . . . . . : Host1" & ControlChars.NewLine & _
     "Primary Dns Suffix  . . . . . . . :" & ControlChars.NewLine & _
     "Node Type . . . . . . . . . . . . : Mixed" & ControlChars.NewLine & _
     "IP Routing Enabled. . . . . . . . : No" & ControlChars.NewLine & _
@@ -222,20 +214,18 @@ Public Class NetworkplusSimulator
     "Physical Address. . . . . . . . . : 00-00-00-00-00-00-00-E0" & ControlChars.NewLine & _
     "DHCP Enabled. . . . . . . . . . . : No" & ControlChars.NewLine & _
     "Autoconfiguration Enabled . . . . : Yes"
-        Return gstr
 
     End Function
 
     Private Function display_pingdetails() As String
 
-        Dim gstr As String = "Pinging Host1 [::1] with 32 bytes of data:" & ControlChars.NewLine & "Reply from ::1: time<1ms" & ControlChars.NewLine & "Reply from ::1: time<1ms" & ControlChars.NewLine & _
+        Return "Pinging Host1 [::1] with 32 bytes of data:" & ControlChars.NewLine & "Reply from ::1: time<1ms" & ControlChars.NewLine & "Reply from ::1: time<1ms" & ControlChars.NewLine & _
         "Reply from ::1: time<1ms" & ControlChars.NewLine & _
       "Reply from ::1: time<1ms" & ControlChars.NewLine & _
       "Ping statistics for ::1:" & ControlChars.NewLine & _
       "    Packets: Sent = 4, Received = 4, Lost = 0 (0% loss)," & ControlChars.NewLine & _
       "Approximate round trip times in milli-seconds:" & ControlChars.NewLine & _
       "Minimum = 0ms, Maximum = 0ms, Average = 0ms"
-        Return gstr
     End Function
 
 End Class
