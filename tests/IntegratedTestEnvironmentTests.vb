@@ -22,8 +22,8 @@ Public Class IntegratedTestEnvironmentTests
 
     Private Function SignIn(ByVal user As String, ByVal password As String) As List(Of String)
         Forms.frmPasswd.Show()
-        Forms.frmPasswd.TextBox1.Text = user
-        Forms.frmPasswd.TextBox2.Text = password
+        Forms.frmPasswd.txtUserName.Text = user
+        Forms.frmPasswd.txtPassword.Text = password
         Return Answer(AddressOf Forms.frmPasswd.cmdSubmit.PerformClick)
     End Function
 
@@ -32,7 +32,7 @@ Public Class IntegratedTestEnvironmentTests
         Assert.Empty(SignIn("administrator", "Passw0rd"))
         Assert.True(Forms.frmSelExam.Visible)
         Assert.False(Forms.frmPasswd.Visible)
-        Assert.Equal("", Forms.frmPasswd.TextBox1.Text & Forms.frmPasswd.TextBox2.Text)
+        Assert.Equal("", Forms.frmPasswd.txtUserName.Text & Forms.frmPasswd.txtPassword.Text)
     End Sub
 
     <Fact>

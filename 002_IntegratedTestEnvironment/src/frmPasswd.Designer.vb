@@ -27,8 +27,8 @@ Partial Class frmPasswd
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.cmdSubmit = New System.Windows.Forms.Button()
         Me.lblUsrName = New System.Windows.Forms.Label()
-        Me.TextBox2 = New System.Windows.Forms.TextBox()
-        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.txtPassword = New System.Windows.Forms.TextBox()
+        Me.txtUserName = New System.Windows.Forms.TextBox()
         Me.lblHeading = New System.Windows.Forms.Label()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Panel1.SuspendLayout()
@@ -76,22 +76,22 @@ Partial Class frmPasswd
         Me.lblUsrName.TabIndex = 1
         Me.lblUsrName.Text = "User Name "
         '
-        'TextBox2
+        'txtPassword
         '
-        Me.TextBox2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox2.Location = New System.Drawing.Point(203, 123)
-        Me.TextBox2.Name = "TextBox2"
-        Me.TextBox2.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.TextBox2.Size = New System.Drawing.Size(259, 22)
-        Me.TextBox2.TabIndex = 3
+        Me.txtPassword.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtPassword.Location = New System.Drawing.Point(203, 123)
+        Me.txtPassword.Name = "txtPassword"
+        Me.txtPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.txtPassword.Size = New System.Drawing.Size(259, 22)
+        Me.txtPassword.TabIndex = 3
         '
-        'TextBox1
+        'txtUserName
         '
-        Me.TextBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox1.Location = New System.Drawing.Point(203, 63)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(259, 22)
-        Me.TextBox1.TabIndex = 2
+        Me.txtUserName.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtUserName.Location = New System.Drawing.Point(203, 63)
+        Me.txtUserName.Name = "txtUserName"
+        Me.txtUserName.Size = New System.Drawing.Size(259, 22)
+        Me.txtUserName.TabIndex = 2
         '
         'lblHeading
         '
@@ -110,9 +110,9 @@ Partial Class frmPasswd
         Me.Panel1.Controls.Add(Me.cmdSubmit)
         Me.Panel1.Controls.Add(Me.lblHeading)
         Me.Panel1.Controls.Add(Me.cmdCancel)
-        Me.Panel1.Controls.Add(Me.TextBox1)
+        Me.Panel1.Controls.Add(Me.txtUserName)
         Me.Panel1.Controls.Add(Me.lblUsrName)
-        Me.Panel1.Controls.Add(Me.TextBox2)
+        Me.Panel1.Controls.Add(Me.txtPassword)
         Me.Panel1.Controls.Add(Me.lblPwd)
         Me.Panel1.Location = New System.Drawing.Point(25, 23)
         Me.Panel1.Name = "Panel1"
@@ -136,8 +136,8 @@ Partial Class frmPasswd
 
     End Sub
     Friend WithEvents lblPwd As System.Windows.Forms.Label
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtUserName As System.Windows.Forms.TextBox
+    Friend WithEvents txtPassword As System.Windows.Forms.TextBox
     Friend WithEvents cmdSubmit As System.Windows.Forms.Button
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents lblUsrName As System.Windows.Forms.Label

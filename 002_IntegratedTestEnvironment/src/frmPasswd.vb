@@ -80,22 +80,22 @@ Private Shared Function LogonUser(<MarshalAs(UnmanagedType.VBByRefStr)> _
     Private Sub cmdSubmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSubmit.Click
 
         ' Empty fields are rejected before any logon attempt or helper launch.
-        If TextBox1.Text = "" Then
+        If txtUserName.Text = "" Then
             MsgBox("Please enter the username", MsgBoxStyle.Critical, "Login Error")
             Exit Sub
         End If
-        If TextBox2.Text = "" Then
+        If txtPassword.Text = "" Then
             MsgBox("Please enter the password", MsgBoxStyle.Critical, "Login Error")
             Exit Sub
         End If
         If WindowsVersionForCredentials() = True Then
             Dim AuthCheck As Boolean
-            AuthCheck = IsNTPasswordValid(TextBox1.Text, TextBox2.Text, "")
+            AuthCheck = IsNTPasswordValid(txtUserName.Text, txtPassword.Text, "")
             If AuthCheck = True Then
                 ' Clearing before hiding keeps the credentials off the form when it is shown
                 ' again.
-                TextBox1.Text = ""
-                TextBox2.Text = ""
+                txtUserName.Text = ""
+                txtPassword.Text = ""
                 frmSelExam.Show()
                 Me.Hide()
             Else
@@ -107,7 +107,7 @@ Private Shared Function LogonUser(<MarshalAs(UnmanagedType.VBByRefStr)> _
             MyProcess.StartInfo.FileName = My.Application.Info.DirectoryPath & "\uuuu.exe"
 
             ' Trim is applied only on this path. The LogonUser path passes the text as typed.
-            Dim S = "xxx" & "," & Trim(TextBox1.Text) & "," & Trim(TextBox2.Text)
+            Dim S = "xxx" & "," & Trim(txtUserName.Text) & "," & Trim(txtPassword.Text)
             ' Quoted as one argument, so spaces, quotes and backslashes reach the helper as typed.
             MyProcess.StartInfo.Arguments = """" & Regex.Replace(Regex.Replace(S, "(\\*)""", "$1$1\"""), "(\\+)$", "$1$1") & """"
             MyProcess.Start()
@@ -126,8 +126,8 @@ Private Shared Function LogonUser(<MarshalAs(UnmanagedType.VBByRefStr)> _
             End If
             If i = 1 Then
 
-                TextBox1.Text = ""
-                TextBox2.Text = ""
+                txtUserName.Text = ""
+                txtPassword.Text = ""
                 frmSelExam.Show()
                 Me.Hide()
 
@@ -141,8 +141,8 @@ Private Shared Function LogonUser(<MarshalAs(UnmanagedType.VBByRefStr)> _
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        TextBox1.Text = ""
-        TextBox2.Text = ""
+        txtUserName.Text = ""
+        txtPassword.Text = ""
         frmITE.Show()
         Me.Hide()
     End Sub
@@ -155,9 +155,9 @@ Private Shared Function LogonUser(<MarshalAs(UnmanagedType.VBByRefStr)> _
     End Sub
 
     Private Sub frmPasswd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        TextBox1.Text = ""
-        TextBox2.Text = ""
-        TextBox1.Focus()
+        txtUserName.Text = ""
+        txtPassword.Text = ""
+        txtUserName.Focus()
 
     End Sub
 
