@@ -34,30 +34,26 @@ Public Class frmSelExam
 
         Dim query As String = "Select ExamNum,ExamTitle from ExamInfo"
         Dim exam As String = ""
-        Dim exam2 As String = ""
-        Dim name As String = ""
+        Dim examNum As String = ""
+        Dim examTitle As String = ""
         MyCommand = New OleDbCommand(query, MyConnection)
         Dim dr As OleDbDataReader = MyCommand.ExecuteReader()
         ' Each item reads ExamNum(ExamTitle). For example, 101 and Networking give
         ' "101(Networking)". A null in either column fails the conversion to String.
         Try
-        While dr.Read()
+            While dr.Read()
 
-            exam2 = ""
-            name = ""
-            exam2 = dr.Item(0)
-            name = dr.Item(1)
-            exam = exam2 & "(" & name & ")"
-            cboExamList.Items.Add(exam)
-            exam = ""
+                examNum = dr.Item(0)
+                examTitle = dr.Item(1)
+                exam = examNum & "(" & examTitle & ")"
+                cboExamList.Items.Add(exam)
 
-        End While
+            End While
         Finally
             dr.Close()
             MyCommand.Dispose()
             MyConnection.Close()
         End Try
-        
 
     End Sub
 
