@@ -31,7 +31,7 @@ Public Class NetworkplusSimulator
     Private Sub txtconsole_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtconsole.KeyPress
         ' Only Enter is handled and e.Handled is never set, so the TextBox still processes the
         ' keystroke after this handler returns.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             query_rec = fetchcommand_typed()
             If command_check(query_rec) Then
                 strbuffer = txtconsole.Text
